@@ -9,6 +9,7 @@ Imports System.Net
 #Region "Orar"
 Public Class orar
 
+    Public GithubHost As String = If(Environment.GetEnvironmentVariable("ORAR_SERVER"), "https://raw.githubusercontent.com/")
     Public GithubUser As String = "Jalsanex"
     Public GithubRepo As String = "obmenia-database"
     Public GithubBranch As String = "master"
@@ -30,7 +31,7 @@ Public Class orar
     Private Sub FileFetcher_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles fileFetcher.DoWork
         Try
             Dim downloader = New WebClient
-            downloader.DownloadFile("https://raw.githubusercontent.com/" & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.png", GetTempPath() & "Orar.png")
+            downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.png", GetTempPath() & "Orar.png")
             success = True
             downloader.Dispose()
         Catch
@@ -88,7 +89,7 @@ Public Class orar
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
                 Dim downloader = New WebClient
-                downloader.DownloadFile("https://raw.githubusercontent.com/" & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.xlsx", sfd.FileName)
+                downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.xlsx", sfd.FileName)
                 downloader.Dispose()
             Catch
                 MsgBox("Unable to export XLSX file! Make sure you have a stable Internet connection.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Export as XLSX")
@@ -99,7 +100,7 @@ Public Class orar
     Private Sub ProgramToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProgramToolStripMenuItem.Click
         Try
             Dim versionInfo = GetVersionInfo(Application.ExecutablePath).ProductVersion.ToString()
-            Dim request = DirectCast(System.Net.WebRequest.Create("https://raw.githubusercontent.com/" & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/versionInfo.txt"), System.Net.HttpWebRequest)
+            Dim request = DirectCast(System.Net.WebRequest.Create(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/versionInfo.txt"), System.Net.HttpWebRequest)
             request.Timeout = 5000
             Dim response = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
             Dim sr = New System.IO.StreamReader(response.GetResponseStream())
@@ -110,7 +111,7 @@ Public Class orar
             Else
                 If MsgBox("A newer version is available!" & vbNewLine & vbNewLine & "Latest version: " & newestversion & vbNewLine & "Current version: " & versionInfo & vbNewLine & vbNewLine & "Would you like to download it now?", MsgBoxStyle.OkCancel + MsgBoxStyle.Information + MsgBoxStyle.DefaultButton1, "Program Updater") = MsgBoxResult.Ok Then
                     My.Computer.FileSystem.WriteAllBytes(GetTempPath() & "update.ps1", My.Resources.update, False)
-                    System.Diagnostics.Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & GetTempPath() & "update.ps1"" -url ""https://raw.githubusercontent.com/" & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.exe"" -path """"""" & Application.ExecutablePath & """""""")
+                    System.Diagnostics.Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & GetTempPath() & "update.ps1"" -url """ & GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.exe"" -path """"""" & Application.ExecutablePath & """""""")
                     Me.Close()
                 End If
             End If

@@ -33,7 +33,7 @@ Public Class assignmentsPanel
             Dim xml_doc As New XmlDocument()
             ' With no resolver, external references in the file are not fetched.
             xml_doc.XmlResolver = Nothing
-            xml_doc.Load("https://raw.githubusercontent.com/" & orar.GithubUser & "/" & orar.GithubRepo & "/" & orar.GithubBranch & "/orarFiles/assignmentsList.xml")
+            xml_doc.Load(orar.GithubHost & orar.GithubUser & "/" & orar.GithubRepo & "/" & orar.GithubBranch & "/orarFiles/assignmentsList.xml")
 
             'Getting assignments;
             Dim xml_nodes As XmlNodeList = xml_doc.SelectNodes("/assignments/assignment")

@@ -27,7 +27,7 @@ Public Class eventsPanel
             ' Each event needs type, name, day and month attributes and a first child node. A
             ' missing one or a non-numeric day or month throws into the Catch, keeping the items
             ' read so far.
-            Using sourceReader As XmlReader = XmlReader.Create("https://raw.githubusercontent.com/" + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/eventsList.xml", readerSettings)
+            Using sourceReader As XmlReader = XmlReader.Create(orar.GithubHost + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/eventsList.xml", readerSettings)
                 source.Load(sourceReader)
             End Using
             Dim nodeList As XmlNodeList = source.SelectNodes("/events/event")

@@ -21,7 +21,7 @@ Public Class materialsPanel
         descList.Clear()
         linkList.Clear()
         Try
-            Dim req As HttpWebRequest = HttpWebRequest.Create("https://raw.githubusercontent.com/" + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/materialsList.txt")
+            Dim req As HttpWebRequest = HttpWebRequest.Create(orar.GithubHost + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/materialsList.txt")
             req.Timeout = 5000
             Dim resp As HttpWebResponse = req.GetResponse
             Dim respIn As New StreamReader(resp.GetResponseStream)

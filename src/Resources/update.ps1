@@ -2,9 +2,10 @@
 # address of the newest Orar.exe and the path of the running program, then closes the program.
 param([string]$url, [string]$path)
 
-# Wait until the program has closed.
-while (Get-Process | Where-Object { $_.Id -ne $PID -and ($_.Path -eq $path -or "$($_.CommandLine)".Contains($path)) }) {
-    Start-Sleep -Milliseconds 500
+# Wait until the program that started this script has closed.
+$program = (Get-Process -Id $PID).Parent
+if ($program -and ($program.Path -eq $path -or "$($program.CommandLine)".Contains($path))) {
+    $program.WaitForExit()
 }
 Invoke-WebRequest -Uri $url -OutFile $path
 Start-Process $path

@@ -1,5 +1,3 @@
-Imports System.Diagnostics
-
 ''' <summary>One test a job, driven through the program's own forms and menus.</summary>
 Public Class JobTests
     Inherits FormTest

@@ -1,5 +1,3 @@
-Imports System.Diagnostics
-
 ''' <summary>The rules and error paths the jobs rest on.</summary>
 Public Class RuleTests
     Inherits FormTest
@@ -38,23 +36,14 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub FailedDownloadShowsTheErrorPicture()
+    Public Sub FailedDownloadsGiveTheErrorPictureAndMessages()
         Ui.Run(Sub()
                    Forms.orar.Show()
                    WaitFor(Function() Forms.orar.statusDisp.Text = "Failed to download!")
                    Assert.Equal(Global.Orar.My.Resources.error_img.Size, Forms.orar.orarDisplay.Image.Size)
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub ExportsReportWhatTheyCannotDo()
-        Ui.Run(Sub()
-                   Forms.orar.Show()
-                   WaitFor(Function() Forms.orar.statusDisp.Text = "Failed to download!")
                    Assert.StartsWith("Unable to export schedule as it hasn't been downloaded yet!", Answer(AddressOf Forms.orar.ExportAsPNGToolStripMenuItem.PerformClick))
                    Dim target = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
-                   Dim message = Answer(AddressOf Forms.orar.ExportAsXLSXToolStripMenuItem.PerformClick, saveAs:=target)
-                   Assert.StartsWith("Unable to export XLSX file!", message)
+                   Assert.StartsWith("Unable to export XLSX file!", Answer(AddressOf Forms.orar.ExportAsXLSXToolStripMenuItem.PerformClick, saveAs:=target))
                End Sub)
     End Sub
 

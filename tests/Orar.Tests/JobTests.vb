@@ -99,7 +99,7 @@ Public Class JobTests
                        Assert.StartsWith("A newer version is available!", message)
                        Assert.True(main.IsDisposed)
                    End Sub)
-            Ui.WaitFor(Function() File.Exists(bin & "/arguments"))
+            Ui.WaitFor(Function() File.Exists(bin & "/arguments") AndAlso File.ReadAllText(bin & "/arguments").EndsWith(vbLf))
         Finally
             Environment.SetEnvironmentVariable("PATH", searchPath)
         End Try

@@ -48,6 +48,9 @@ Public Class Form1
     End Sub
 
     Private Sub ScheduleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScheduleToolStripMenuItem.Click
+        ' RunWorkerAsync throws if the worker is still busy, so a click during a download is
+        ' ignored and that download shows its result.
+        If fileFetcher.IsBusy Then Exit Sub
         statusDisp.Text = "Updating..."
         Dim toDisp = orarDisplay.Image
         orarDisplay.Image = My.Resources.loading_img
@@ -60,7 +63,6 @@ Public Class Form1
             ' The cache is deleted before downloading, so a failed download leaves no cache. The
             ' next launch then downloads again, and PNG export refuses.
             IO.File.Delete(IO.Path.GetTempPath & "Orar.png")
-            ' RunWorkerAsync throws if the worker is still busy.
             fileFetcher.RunWorkerAsync()
         Else
             fileFetcher.RunWorkerAsync()

@@ -52,6 +52,7 @@ Public Class orar
     End Sub
 
     Private Sub ScheduleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ScheduleToolStripMenuItem.Click
+        If fileFetcher.IsBusy Then Exit Sub
         statusDisp.Text = "Updating..."
         Dim orar = orarDisplay.Image
         orarDisplay.Image = My.Resources.loading_img

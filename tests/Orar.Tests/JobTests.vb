@@ -29,10 +29,13 @@ Public Class JobTests
         Ui.Run(Sub()
                    Forms.orar.Show()
                    Forms.orar.ScheduleToolStripMenuItem.PerformClick()
+                   ' A second click while that download runs leaves it to finish.
+                   Forms.orar.ScheduleToolStripMenuItem.PerformClick()
                    WaitFor(Function() Forms.orar.statusDisp.Text = "Up to date!")
                    Assert.Equal(200, Forms.orar.orarDisplay.Image.Width)
                End Sub)
         Assert.Equal(Picture(200), File.ReadAllBytes(Cached))
+        Assert.Equal({"Orar.png"}, Server.Requests)
     End Sub
 
     <Fact>

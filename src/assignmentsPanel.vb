@@ -54,8 +54,9 @@ Public Class assignmentsPanel
 
             Dim n As Integer = 0
             While n <= assignmentsList.Items.Count - 1
-                ' Only month and day are compared, so on 15.3 an item due 14.3 or 2.2 is removed
-                ' while 15.3 and 1.4 stay.
+                ' Only month and day are compared, and a month one to six months back, counted
+                ' across the year's end, is past. So on 15.3 an item due 14.3 or 2.2 is removed
+                ' while 15.3 and 1.4 stay, and on 15.12 an item due 10.1 (of next year) stays.
                 If monthList(n) = curMonth Then
                     If dayList(n) < curDay Then
                         nameList.RemoveAt(n)
@@ -66,7 +67,7 @@ Public Class assignmentsPanel
                         ' n is not advanced because RemoveAt shifts the next item into slot n.
                         Continue While
                     End If
-                ElseIf monthList(n) < curMonth Then
+                ElseIf (curMonth - monthList(n) + 12) Mod 12 <= 6 Then
                     nameList.RemoveAt(n)
                     descList.RemoveAt(n)
                     dayList.RemoveAt(n)

@@ -43,8 +43,9 @@ Public Class eventsPanel
                 cnt += 1
             Next
             Dim index As Integer = 0
-            ' Dates have no year. A month below the current one counts as past. On 15.03, the
-            ' event 10.03 is removed, while 15.03 and 02.04 are kept.
+            ' Dates have no year. A month one to six months back, counted across the year's end,
+            ' counts as past. On 15.03, the event 10.03 is removed, while 15.03 and 02.04 are
+            ' kept; on 15.12, the event 10.01 (of next year) is kept.
             While index <= eventsList.Items.Count - 1
                 'client date = current date
                 If monthList(index) = currMonth Then
@@ -64,8 +65,8 @@ Public Class eventsPanel
                         Continue While
                     End If
                 Else
-                    'if event month is smaller than the current month
-                    If monthList(index) < currMonth Then
+                    'if event month is one to six months before the current month
+                    If (currMonth - monthList(index) + 12) Mod 12 <= 6 Then
                         'delete it
                         nameList.RemoveAt(index)
                         descList.RemoveAt(index)
@@ -74,7 +75,7 @@ Public Class eventsPanel
                         eventsList.Items.RemoveAt(index)
                         Continue While
                     End If
-                    'if event month is larger than the current month
+                    'if event month is one of the coming months
                     'do not delete it.
                 End If
                 index += 1

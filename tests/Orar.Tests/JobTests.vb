@@ -114,14 +114,15 @@ Public Class JobTests
 
     <Fact>
     Public Sub EventsListsComingEventsAndShowsTheClickedOne()
-        Server.Serve("eventsList.xml", Lists.Events(Lists.Item(Date.Today, "test", "Algebra", "Chapter 3"), Lists.Item(#12/31/2000#, "event", "Party", "Hall")))
+        Dim nextMonth = Date.Today.AddMonths(1)
+        Server.Serve("eventsList.xml", Lists.Events(Lists.Item(Date.Today, "test", "Algebra", "Chapter 3"), Lists.Item(nextMonth, "event", "Party", "Hall")))
         Ui.Run(Sub()
                    Dim panel = Forms.eventsPanel
                    panel.Show()
                    Assert.Equal({"TEST: Algebra", "EVENT: Party"}, panel.eventsList.Items.Cast(Of String))
                    panel.eventsList.SelectedIndex = 1
-                   Assert.Equal({"Party", "Hall", "31.12"}, {panel.eventNameDisp.Text, panel.eventDescDisp.Text, panel.eventDateDisp.Text})
-                   Server.Serve("eventsList.xml", Lists.Events(Lists.Item(#12/31/2000#, "teza", "Thesis", "All")))
+                   Assert.Equal({"Party", "Hall", nextMonth.Day & "." & nextMonth.Month}, {panel.eventNameDisp.Text, panel.eventDescDisp.Text, panel.eventDateDisp.Text})
+                   Server.Serve("eventsList.xml", Lists.Events(Lists.Item(Date.Today, "teza", "Thesis", "All")))
                    panel.refreshBtn.PerformClick()
                    Assert.Equal({"TEZA: Thesis"}, panel.eventsList.Items.Cast(Of String))
                End Sub)
@@ -129,7 +130,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub AssignmentsListsComingAssignmentsAndShowsTheClickedOne()
-        Server.Serve("assignmentsList.xml", Lists.Assignments(Lists.Item(Date.Today, "english", "Essay", "Two pages"), Lists.Item(#12/31/2000#, "history", "Timeline", "1800-1900")))
+        Server.Serve("assignmentsList.xml", Lists.Assignments(Lists.Item(Date.Today, "english", "Essay", "Two pages"), Lists.Item(Date.Today.AddMonths(1), "history", "Timeline", "1800-1900")))
         Ui.Run(Sub()
                    Dim panel = Forms.assignmentsPanel
                    panel.Show()

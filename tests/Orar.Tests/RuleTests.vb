@@ -3,35 +3,36 @@ Public Class RuleTests
     Inherits FormTest
 
     ''' <summary>
-    ''' Served in this order: an earlier month, today, an earlier day this month, the last day of
-    ''' the year. The first and third are dropped (where the calendar has them) and the details of
-    ''' what is left still match.
+    ''' Served in this order: last month, today, yesterday, six months back, next month, five
+    ''' months ahead. Dates have no year, so those across the year's end count by their month: the
+    ''' first, third and fourth are dropped and the details of what is left still match.
     ''' </summary>
     Private Shared Function Dated(kind As String) As String()
-        Dim items As New List(Of String)
-        If Date.Today.Month > 1 Then items.Add(Lists.Item(Date.Today.AddMonths(-1), kind, "Last month", "gone"))
-        items.Add(Lists.Item(Date.Today, kind, "Today", "kept"))
-        If Date.Today.Day > 1 Then items.Add(Lists.Item(Date.Today.AddDays(-1), kind, "Yesterday", "gone"))
-        items.Add(Lists.Item(#12/31/2000#, kind, "Year end", "kept too"))
-        Return items.ToArray()
+        Return {Lists.Item(Date.Today.AddMonths(-1), kind, "Last month", "gone"),
+                Lists.Item(Date.Today, kind, "Today", "kept"),
+                Lists.Item(Date.Today.AddDays(-1), kind, "Yesterday", "gone"),
+                Lists.Item(Date.Today.AddMonths(-6), kind, "Half a year ago", "gone"),
+                Lists.Item(Date.Today.AddMonths(1), kind, "Next month", "kept too"),
+                Lists.Item(Date.Today.AddMonths(5), kind, "In five months", "kept")}
     End Function
 
     <Fact>
     Public Sub EventsAndAssignmentsKeepOnlyWhatIsNotPast()
         Server.Serve("eventsList.xml", Lists.Events(Dated("test")))
         Server.Serve("assignmentsList.xml", Lists.Assignments(Dated("art")))
+        Dim nextMonth = Date.Today.AddMonths(1).Day & "." & Date.Today.AddMonths(1).Month
         Ui.Run(Sub()
                    Dim events = Forms.eventsPanel
                    events.Show()
-                   Assert.Equal({"TEST: Today", "TEST: Year end"}, events.eventsList.Items.Cast(Of String))
+                   Assert.Equal({"TEST: Today", "TEST: Next month", "TEST: In five months"}, events.eventsList.Items.Cast(Of String))
                    events.eventsList.SelectedIndex = 1
-                   Assert.Equal({"Year end", "kept too", "31.12"}, {events.eventNameDisp.Text, events.eventDescDisp.Text, events.eventDateDisp.Text})
+                   Assert.Equal({"Next month", "kept too", nextMonth}, {events.eventNameDisp.Text, events.eventDescDisp.Text, events.eventDateDisp.Text})
 
                    Dim assignments = Forms.assignmentsPanel
                    assignments.Show()
-                   Assert.Equal({"ART: Today", "ART: Year end"}, assignments.assignmentsList.Items.Cast(Of String))
+                   Assert.Equal({"ART: Today", "ART: Next month", "ART: In five months"}, assignments.assignmentsList.Items.Cast(Of String))
                    assignments.assignmentsList.SelectedIndex = 1
-                   Assert.Equal({"Year end", "kept too", "31.12"}, {assignments.assignmentNameDisp.Text, assignments.assignmentDescDisp.Text, assignments.assignmentDueDisp.Text})
+                   Assert.Equal({"Next month", "kept too", nextMonth}, {assignments.assignmentNameDisp.Text, assignments.assignmentDescDisp.Text, assignments.assignmentDueDisp.Text})
                End Sub)
     End Sub
 

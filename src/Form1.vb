@@ -108,13 +108,19 @@ Public Class Form1
 
     Private Sub ProgramToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProgramToolStripMenuItem.Click
         Dim localVersion As String = (Diagnostics.FileVersionInfo.GetVersionInfo(Application.ExecutablePath).ProductVersion).ToString
-        Dim requestedServer As Net.HttpWebRequest = Net.HttpWebRequest.Create("https://files.example/database/orarFiles/versionInfo.txt")
-        ' Five-second timeout, in milliseconds.
-        requestedServer.Timeout = 5000
-        Dim responseServer As Net.HttpWebResponse = requestedServer.GetResponse()
-        Dim responseStream As New IO.StreamReader(responseServer.GetResponseStream)
-        Dim publicVersion As String = responseStream.ReadLine()
-        responseStream.Close()
+        Dim publicVersion As String
+        Try
+            Dim requestedServer As Net.HttpWebRequest = Net.HttpWebRequest.Create("https://files.example/database/orarFiles/versionInfo.txt")
+            ' Five-second timeout, in milliseconds.
+            requestedServer.Timeout = 5000
+            Dim responseServer As Net.HttpWebResponse = requestedServer.GetResponse()
+            Dim responseStream As New IO.StreamReader(responseServer.GetResponseStream)
+            publicVersion = responseStream.ReadLine()
+            responseStream.Close()
+        Catch
+            MsgBox("An error has occured while checking for updates!" & vbNewLine & "Make sure you have a stable Internet connection.", 16, "Program Updater")
+            Exit Sub
+        End Try
 
         ' This is a plain string comparison with the server's first line, so any difference is
         ' reported as a newer version.

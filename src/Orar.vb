@@ -30,10 +30,10 @@ Public Class orar
 
     Private Sub FileFetcher_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles fileFetcher.DoWork
         Try
-            Dim downloader = New WebClient
-            downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.png", GetTempPath() & "Orar.png")
-            success = True
-            downloader.Dispose()
+            Using downloader = New WebClient
+                downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.png", GetTempPath() & "Orar.png")
+                success = True
+            End Using
         Catch
             success = False
         End Try
@@ -89,9 +89,9 @@ Public Class orar
         sfd.RestoreDirectory = True
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
-                Dim downloader = New WebClient
-                downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.xlsx", sfd.FileName)
-                downloader.Dispose()
+                Using downloader = New WebClient
+                    downloader.DownloadFile(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.xlsx", sfd.FileName)
+                End Using
             Catch
                 MsgBox("Unable to export XLSX file! Make sure you have a stable Internet connection.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Export as XLSX")
             End Try
@@ -104,9 +104,10 @@ Public Class orar
             Dim request = DirectCast(System.Net.WebRequest.Create(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/versionInfo.txt"), System.Net.HttpWebRequest)
             request.Timeout = 5000
             Dim response = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
-            Dim sr = New System.IO.StreamReader(response.GetResponseStream())
-            Dim newestversion = sr.ReadLine()
-            sr.Close()
+            Dim newestversion As String
+            Using sr = New System.IO.StreamReader(response.GetResponseStream())
+                newestversion = sr.ReadLine()
+            End Using
             If versionInfo = newestversion Then
                 MsgBox("You are using the latest version!" & vbNewLine & vbNewLine & "Current version: " & versionInfo, MsgBoxStyle.Information, "Program Updater")
             Else

@@ -25,21 +25,20 @@ Public Class materials
             Dim ireq As HttpWebRequest = DirectCast(WebRequest.Create("https://data.example/database/master/orarFiles/materialsList.txt"), HttpWebRequest)
             ireq.Timeout = 5000
             Dim iresp As HttpWebResponse = DirectCast(ireq.GetResponse(), HttpWebResponse)
-            Dim sr As StreamReader = New StreamReader(iresp.GetResponseStream())
-            ' The catalogue starts with an item count, then three lines per item: name,
-            ' description, link. A non-numeric count throws and is reported below.
-            Dim iter As Integer = CInt(sr.ReadLine())
-            For materialCounter = 1 To iter Step 1
-                nameList.Add(sr.ReadLine())
-                descList.Add(sr.ReadLine())
-                linkList.Add(sr.ReadLine())
-            Next
+            Using sr As StreamReader = New StreamReader(iresp.GetResponseStream())
+                ' The catalogue starts with an item count, then three lines per item: name,
+                ' description, link. A non-numeric count throws and is reported below.
+                Dim iter As Integer = CInt(sr.ReadLine())
+                For materialCounter = 1 To iter Step 1
+                    nameList.Add(sr.ReadLine())
+                    descList.Add(sr.ReadLine())
+                    linkList.Add(sr.ReadLine())
+                Next
 
-            For Each element In nameList
-                materialsList.Items.Add(element)
-            Next
-
-            sr.Close()
+                For Each element In nameList
+                    materialsList.Items.Add(element)
+                Next
+            End Using
         Catch
             MsgBox("An error occured while fetching the materials catalog! Check your Internet connection and try again.",
                    MsgBoxStyle.Exclamation, "Materials")

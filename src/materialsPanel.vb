@@ -24,21 +24,21 @@ Public Class materialsPanel
             Dim req As HttpWebRequest = HttpWebRequest.Create(orar.GithubHost + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/materialsList.txt")
             req.Timeout = 5000
             Dim resp As HttpWebResponse = req.GetResponse
-            Dim respIn As New StreamReader(resp.GetResponseStream)
-            ' The first line gives the count, then each material takes three lines: name,
-            ' description, link. A count of 2 reads six more lines.
-            items = CInt(respIn.ReadLine)
-            For count = 1 To items
-                nameList.Add(respIn.ReadLine)
-                descList.Add(respIn.ReadLine)
-                linkList.Add(respIn.ReadLine)
-            Next
-            ' Items are shown only after every material is read, so a failure mid-read leaves the
-            ' list box empty.
-            For Each label In nameList
-                materialsList.Items.Add(label)
-            Next
-            respIn.Close()
+            Using respIn As New StreamReader(resp.GetResponseStream)
+                ' The first line gives the count, then each material takes three lines: name,
+                ' description, link. A count of 2 reads six more lines.
+                items = CInt(respIn.ReadLine)
+                For count = 1 To items
+                    nameList.Add(respIn.ReadLine)
+                    descList.Add(respIn.ReadLine)
+                    linkList.Add(respIn.ReadLine)
+                Next
+                ' Items are shown only after every material is read, so a failure mid-read leaves
+                ' the list box empty.
+                For Each label In nameList
+                    materialsList.Items.Add(label)
+                Next
+            End Using
         Catch
             MsgBox("An error occured while fetching the materials catalog! Check your Internet connection and try again.", MsgBoxStyle.Exclamation, "Materials")
         End Try

@@ -39,8 +39,8 @@ Public Class assignmentsPanel
             Dim xml_nodes As XmlNodeList = xml_doc.SelectNodes("/assignments/assignment")
             For Each xml_node As XmlNode In xml_nodes
 
-                ' A missing attribute or non-numeric day or month throws into the Catch, leaving
-                ' the lists partly filled and unfiltered.
+                ' A missing attribute or non-numeric day or month throws into the Catch, which
+                ' empties the list.
                 Dim subj As String = xml_node.Attributes.GetNamedItem("subject").Value
                 nameList.Add(xml_node.Attributes.GetNamedItem("name").Value)
                 dayList.Add(CInt(xml_node.Attributes.GetNamedItem("day").Value))
@@ -80,6 +80,7 @@ Public Class assignmentsPanel
             End While
 
         Catch
+            assignmentsList.Items.Clear()
             'Showing an error;
             MsgBox("An error has encountered while loading the assignments!" & vbNewLine & "Make sure you are connected to the Internet as this task requires an active Internet connection to work.", MsgBoxStyle.Critical, "Assignments")
         End Try

@@ -25,8 +25,8 @@ Public Class eventsPanel
             Dim readerSettings As New XmlReaderSettings()
             readerSettings.DtdProcessing = DtdProcessing.Ignore
             ' Each event needs type, name, day and month attributes and a first child node. A
-            ' missing one or a non-numeric day or month throws into the Catch, keeping the items
-            ' read so far.
+            ' missing one or a non-numeric day or month throws into the Catch, which empties the
+            ' list.
             Using sourceReader As XmlReader = XmlReader.Create(orar.GithubHost + orar.GithubUser + "/" + orar.GithubRepo + "/" + orar.GithubBranch + "/orarFiles/eventsList.xml", readerSettings)
                 source.Load(sourceReader)
             End Using
@@ -81,6 +81,7 @@ Public Class eventsPanel
                 index += 1
             End While
         Catch
+            eventsList.Items.Clear()
             MsgBox("An error has encountered while loading the events!" + vbNewLine + "Make sure you are connected to the Internet as this task requires an active Internet connection to work.", MsgBoxStyle.Critical, "Events")
         End Try
     End Sub

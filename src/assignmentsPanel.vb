@@ -11,10 +11,10 @@ Public Class assignmentsPanel
     Dim monthList As New List(Of Integer)
 
     Private Sub assignments_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        loadEvents()
+        loadAssignments()
     End Sub
 
-    Sub loadEvents()
+    Sub loadAssignments()
         'Declarations;
         Dim curDay As Integer = Date.Now.Day
         Dim curMonth As Integer = Date.Now.Month
@@ -97,6 +97,6 @@ Public Class assignmentsPanel
     End Sub
 
     Private Sub refreshBtn_Click(sender As Object, e As EventArgs) Handles refreshBtn.Click
-        loadEvents()
+        loadAssignments()
     End Sub
 End Class

@@ -100,7 +100,7 @@ Public Class orar
 
     Private Sub ProgramToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProgramToolStripMenuItem.Click
         Try
-            Dim versionInfo = GetVersionInfo(Application.ExecutablePath).ProductVersion.ToString()
+            Dim currentVersion = GetVersionInfo(Application.ExecutablePath).ProductVersion
             Dim request = DirectCast(System.Net.WebRequest.Create(GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/versionInfo.txt"), System.Net.HttpWebRequest)
             request.Timeout = 5000
             Dim response = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
@@ -108,10 +108,10 @@ Public Class orar
             Using sr = New System.IO.StreamReader(response.GetResponseStream())
                 newestversion = sr.ReadLine()
             End Using
-            If versionInfo = newestversion Then
-                MsgBox("You are using the latest version!" & vbNewLine & vbNewLine & "Current version: " & versionInfo, MsgBoxStyle.Information, "Program Updater")
+            If currentVersion = newestversion Then
+                MsgBox("You are using the latest version!" & vbNewLine & vbNewLine & "Current version: " & currentVersion, MsgBoxStyle.Information, "Program Updater")
             Else
-                If MsgBox("A newer version is available!" & vbNewLine & vbNewLine & "Latest version: " & newestversion & vbNewLine & "Current version: " & versionInfo & vbNewLine & vbNewLine & "Would you like to download it now?", MsgBoxStyle.OkCancel + MsgBoxStyle.Information + MsgBoxStyle.DefaultButton1, "Program Updater") = MsgBoxResult.Ok Then
+                If MsgBox("A newer version is available!" & vbNewLine & vbNewLine & "Latest version: " & newestversion & vbNewLine & "Current version: " & currentVersion & vbNewLine & vbNewLine & "Would you like to download it now?", MsgBoxStyle.OkCancel + MsgBoxStyle.Information + MsgBoxStyle.DefaultButton1, "Program Updater") = MsgBoxResult.Ok Then
                     My.Computer.FileSystem.WriteAllBytes(GetTempPath() & "update.ps1", My.Resources.update, False)
                     System.Diagnostics.Process.Start("powershell.exe", "-ExecutionPolicy bypass """ & GetTempPath() & "update.ps1"" -url """ & GithubHost & GithubUser & "/" & GithubRepo & "/" & GithubBranch & "/orarFiles/Orar.exe"" -path """"""" & Application.ExecutablePath & """""""")
                     Me.Close()

@@ -20,7 +20,7 @@ Public Class orar
             statusDisp.Text = "Downloading..."
             orarDisplay.Image = My.Resources.loading_img
             orarDisplay.SizeMode = PictureBoxSizeMode.AutoSize
-            fileFetcher.RunWorkerAsync(Nothing)
+            fileFetcher.RunWorkerAsync()
         Else
             orarDisplay.Image = Image.FromFile(GetTempPath() & "Orar.png")
             orarDisplay.SizeMode = PictureBoxSizeMode.Zoom
@@ -60,9 +60,9 @@ Public Class orar
         orar.Dispose()
         If File.Exists(GetTempPath() & "Orar.png") Then
             File.Delete(GetTempPath() & "Orar.png")
-            Call fileFetcher.RunWorkerAsync(Nothing)
+            fileFetcher.RunWorkerAsync()
         Else
-            Call fileFetcher.RunWorkerAsync(Nothing)
+            fileFetcher.RunWorkerAsync()
         End If
     End Sub
 
